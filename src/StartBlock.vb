@@ -95,7 +95,7 @@ Public Class StartBlock
         Block = _pBlock
         Block.Parent = Main.pMain
         Block.Size = New Size(BLOCK_WIDTH, BLOCK_HEIGHT)
-        Main.tt.SetToolTip(Block, Resource)
+        Main.ToolTipHelper.SetToolTip(Block, Resource)
 
         ' Icon 
         Dim ip As New PictureBox
@@ -111,7 +111,7 @@ Public Class StartBlock
         ' BLOCK_WIDTH, 120.
         ip.Left = (Block.ClientSize.Width - ip.Width) / 2
         ip.Cursor = Cursors.Hand
-        Main.tt.SetToolTip(ip, Nosa("change_res"))
+        Main.ToolTipHelper.SetToolTip(ip, Nosa("change_res"))
 
         ' Delete 
         Dim tdel As New Label
@@ -124,7 +124,7 @@ Public Class StartBlock
         ' the label 2 pixels from the right edge.
         tdel.Left = Block.ClientSize.Width - tdel.Width - 2
         tdel.Cursor = Cursors.Hand
-        Main.tt.SetToolTip(tdel, Nosa("remove1"))
+        Main.ToolTipHelper.SetToolTip(tdel, Nosa("remove1"))
 
         ' Title 
         Dim lTitle As New Label
@@ -165,7 +165,7 @@ Public Class StartBlock
         ' 120 - 18 = 102 pixels wide, which leaves a 9-pixel margin on both sides.
         lTitle.Width = Block.ClientSize.Width - 18
         lTitle.TextAlign = ContentAlignment.MiddleCenter
-        Main.tt.SetToolTip(lTitle, lTitle.Text)
+        Main.ToolTipHelper.SetToolTip(lTitle, lTitle.Text)
 
         ' Keys 
         Dim shortcut As New TextBox
@@ -182,7 +182,7 @@ Public Class StartBlock
         ' through Shortcut_KeyUp.
         shortcut.ReadOnly = True
         shortcut.BackColor = Color.White
-        Main.tt.SetToolTip(shortcut, Nosa("set_keys"))
+        Main.ToolTipHelper.SetToolTip(shortcut, Nosa("set_keys"))
 
         ' Moving onto a child control raises MouseLeave on the panel. The children's MouseEnter
         ' handlers therefore highlight the tile again.

@@ -498,6 +498,18 @@ Namespace My
                 Me("to_tray") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8765/verify")>  _
+        Public Property u_license() As String
+            Get
+                Return CType(Me("u_license"),String)
+            End Get
+            Set
+                Me("u_license") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
