@@ -1,0 +1,23 @@
+' Starts the launcher: sets the paths, loads the blocks' data file and the interface language,
+' upgrades the settings and runs the main window.
+Module Start
+
+    <STAThread()>
+    Sub Main()
+        startPath = Application.StartupPath
+        dataFile = startPath & "\data.xml"
+        ' A first start has no data file yet; AddSB saves the first block into an empty WEKL_DATA.
+        If IO.File.Exists(dataFile) Then
+            ConfigDocument.Load(dataFile)
+        Else
+            ConfigDocument.LoadXml("<WEKL_DATA/>")
+        End If
+        UpgradeSettings()
+        If My.Settings.lang = "" Then My.Settings.lang = "en"
+        LanguageDocument.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
+        LanguageElement = LanguageDocument("LANG_TEXT")
+        Application.EnableVisualStyles()
+        Application.Run(My.Forms.Main)
+    End Sub
+
+End Module
