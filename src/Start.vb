@@ -12,7 +12,11 @@ Module Start
         Else
             ConfigDocument.LoadXml("<WEKL_DATA/>")
         End If
+        Dim firstStart As Boolean = Not My.Settings.upgraded
         UpgradeSettings()
+        ' Mono's Upgrade blanks every setting instead of copying an earlier version's, so there the
+        ' first start takes the defaults back.
+        If firstStart AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then My.Settings.Reset() : My.Settings.upgraded = True : My.Settings.Save()
         If My.Settings.lang = "" Then My.Settings.lang = "en"
         LanguageDocument.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
         LanguageElement = LanguageDocument("LANG_TEXT")
