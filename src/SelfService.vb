@@ -210,6 +210,8 @@ Module SelfService
 		If Not startPath Like "*Debug" Then On Error Resume Next
 
 		With CType(sender, PictureBox)
+			' On Mono a new border recreates the window, which raises MouseLeave with the pointer still inside.
+			If .ClientRectangle.Contains(.PointToClient(Cursor.Position)) Then Exit Sub
 			.BorderStyle = BorderStyle.None
 			.BackColor = Color.White
 		End With
