@@ -201,6 +201,8 @@ Public Class StartBlock
 
     Private Sub Blocks_MouseEnter(ByVal sender As Object, ByVal e As EventArgs)
         If startPath Like "*Debug" = False Then On Error Resume Next
+        ' On Mono a new border recreates the window and raises MouseEnter again; a highlighted tile is left as it is.
+        If Block.BorderStyle = BorderStyle.FixedSingle Then Exit Sub
         ' Clearing every tile first means only the tile under the pointer stays highlighted.
         For Each g As StartBlock In allSBs
             g.Block.BorderStyle = BorderStyle.None
@@ -212,6 +214,8 @@ Public Class StartBlock
 
     Private Sub Blocks_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
         If startPath Like "*Debug" = False Then On Error Resume Next
+        ' On Mono a new border recreates the window, which raises MouseLeave with the pointer still inside.
+        If Block.ClientRectangle.Contains(Block.PointToClient(Cursor.Position)) Then Exit Sub
         Block.BorderStyle = BorderStyle.None
         Block.BackColor = Color.White
     End Sub
