@@ -122,6 +122,10 @@ Public Class SelRes
 
     Private Sub tc_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tc.Selected
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
+        ' Mono shows pages only through Control.Visible and, when the dialog is shown anew, hides no
+        ' page that was shown before, so the folder page could cover the web page; only the
+        ' selected page stays shown.
+        For Each pg As Control In tc.TabPages : pg.Visible = pg Is e.TabPage : Next
         ' Index 1 is the folder tab; the dialog repeats until AddSB or ChangeSBRes succeeds, and a
         ' cancel switches back to the programs tab without closing.
         If e.TabPageIndex = 1 Then
