@@ -1,5 +1,5 @@
 ' Starts the launcher: sets the paths, loads the blocks' data file and the interface language,
-' upgrades the settings and runs the main window.
+' upgrades the settings, verifies a stored licence key and runs the main window.
 Module Start
 
     <STAThread()>
@@ -20,6 +20,8 @@ Module Start
         If My.Settings.lang = "" Then My.Settings.lang = "en"
         LanguageDocument.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
         LanguageElement = LanguageDocument("LANG_TEXT")
+        ' A stored key is verified in the background; once it is accepted, tBg_Tick shows the licence.
+        If My.Settings.key.Length > 0 Then Threading.Tasks.Task.Run(Sub() verifiedKey = TSSFL.Utility.General.VerifyLicense(My.Settings.key, "WEKL", licCompany, licUser, licenseType, licensedPCs, licExpire) = "")
         Application.EnableVisualStyles()
         Application.Run(My.Forms.Main)
     End Sub
