@@ -25,6 +25,28 @@ Public Class LauncherTests
         Environment.SetEnvironmentVariable("TMPDIR", _dir)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next message box (or other modal form) that this thread shows with the given
+    ''' button, as a person would, and gives back its text.
+    ''' </summary>
+    Private Function Answer(ByVal button As DialogResult) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then
+                                       t.Stop()
+                                       Dim text As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       texts.Add(If(text Is Nothing, f.Text, text.GetValue(f)))
+                                       f.DialogResult = button
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return texts
+    End Function
+
     Private Function Opened() As String
         Dim log As String = Path.Combine(_dir, "explorer-stub.log")
         For i As Integer = 1 To 50
@@ -136,6 +158,156 @@ Public Class LauncherTests
         Next
         Assert.Equal("Trial version", Nosa("Trial_Version"))
         Assert.Equal("no_such_key", Nosa("no_such_key"))
+    End Sub
+
+    <Fact>
+    Public Sub ABlockChangesItsResourceAndShortcutAndIsRemoved()
+        ConfigDocument.LoadXml("<WEKL_DATA><L1 path=""https://www.example.org"" keys=""Ctrl+A"" title="""" enabled=""Y""/>" &
+                               "<L2 path=""" & _dir & """ keys=""Alt+L1"" title="""" enabled=""Y""/></WEKL_DATA>")
+        LoadSBs()
+        currentSB = allSBs(0)
+        Assert.True(ChangeSBRes("https://www.example.net", "Net"))
+        Dim saved As New XmlDocument
+        saved.Load(dataFile)
+        Assert.Equal("https://www.example.net", saved("WEKL_DATA")("L1").GetAttribute("path"))
+        Assert.Equal("Net", saved("WEKL_DATA")("L1").GetAttribute("title"))
+        Assert.Equal("Ctrl+A", saved("WEKL_DATA")("L1").GetAttribute("keys"))
+        ' The shortcut box takes Ctrl or Alt with a key, and refuses what another block holds.
+        Dim box As TextBox = allSBs(0).Block.Controls.OfType(Of TextBox).First
+        Dim keyUp As MethodInfo = GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance)
+        keyUp.Invoke(box, New Object() {New KeyEventArgs(Keys.Control Or Keys.B)})
+        Dim used As List(Of String) = Answer(DialogResult.OK)
+        keyUp.Invoke(box, New Object() {New KeyEventArgs(Keys.Alt Or Keys.D1)})
+        Assert.StartsWith(Nosa("key_used"), used(0))
+        saved.Load(dataFile)
+        Assert.Equal("Ctrl+B", saved("WEKL_DATA")("L1").GetAttribute("keys"))
+        Assert.Equal("Ctrl+B", box.Text)
+        ' Only OK on the prompt removes the block.
+        Dim del As Label = allSBs(0).Block.Controls.OfType(Of Label).First(Function(l) l.Text = "x")
+        Dim click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Answer(DialogResult.Cancel)
+        click.Invoke(del, New Object() {EventArgs.Empty})
+        Assert.Equal(2, allSBs.Count)
+        Answer(DialogResult.OK)
+        click.Invoke(del, New Object() {EventArgs.Empty})
+        saved.Load(dataFile)
+        Assert.Null(saved("WEKL_DATA")("L1"))
+        Assert.Equal(_dir, allSBs.Single.Resource)
+    End Sub
+
+    <Fact>
+    Public Sub TheTrialHoldsNoFourthBlock()
+        For Each res As String In {"https://a.example.org", "https://b.example.org", "https://c.example.org"}
+            AddSB(res)
+        Next
+        Dim add As PictureBox = allSBs(0).Block.Parent.Controls.OfType(Of PictureBox).Single
+        Dim shown As List(Of String) = Answer(DialogResult.No)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(add, New Object() {EventArgs.Empty})
+        Assert.Contains(Nosa("trial_limit_wekl"), shown.Single)
+        Assert.Equal(3, allSBs.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SelResShowsOnlyThePageOfTheSelectedTab()
+        Dim sr As New SelRes
+        ' As after a folder was picked: Mono left the folder page shown when the dialog closed.
+        CType(sr.tpFolders, Control).Visible = True
+        Dim shown() As Boolean = {}
+        Dim tick As New Timer With {.Interval = 500}
+        AddHandler tick.Tick, Sub()
+                                  tick.Stop()
+                                  sr.tc.SelectedTab = sr.tpWeb
+                                  shown = {CType(sr.tpWeb, Control).Visible, CType(sr.tpFolders, Control).Visible}
+                                  sr.Close()
+                              End Sub
+        tick.Start()
+        sr.ShowDialog()
+        Assert.Equal({True, False}, shown)
+        sr.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingSlovenianSavesTheLanguageAndSwitchesTheTexts()
+        My.Settings.lang = "en"
+        Dim form As New Main
+        GetType(Main).GetMethod("cmsLangs_ItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {form, New ToolStripItemClickedEventArgs(New ToolStripMenuItem(LanguageSlovenian))})
+        My.Settings.Reload()
+        Assert.Equal("sl", My.Settings.lang)
+        Assert.Equal("Preizkusna različica", Nosa("trial_version"))
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CheckLatestVerTellsANewerVersionFromTheSameOne()
+        Dim ver As String = Path.Combine(_dir, "wekl.txt")
+        My.Settings.u_ver = New Uri(ver).AbsoluteUri
+        For Each v As String In {"2.1", "2.0"}
+            File.WriteAllText(ver, v)
+            Dim shown As List(Of String) = Answer(DialogResult.Cancel)
+            CheckLatestVer()
+            Assert.Equal(Nosa(If(v = "2.0", "no_new_ver", "new_ver_found")), shown.Single)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub OptionsAreSavedAndRunAtStartIsRegistered()
+        Const run As String = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run"
+        Dim form As New Main
+        form.cbAutoRun.Checked = True
+        Assert.Equal(startPath & "\GarveVex Key Launcher.exe", Microsoft.Win32.Registry.GetValue(run, "GarveVex Key Launcher", Nothing))
+        form.cbAutoRun.Checked = False
+        form.cbToTray.Checked = True
+        My.Settings.Reload()
+        Assert.Null(Microsoft.Win32.Registry.GetValue(run, "GarveVex Key Launcher", Nothing))
+        Assert.False(My.Settings.auto_run)
+        Assert.True(My.Settings.to_tray)
+        form.cbToTray.Checked = False
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AFirstStartSavesItsFirstBlockAndALaterOneSendsTheStoredKey()
+        ' Start.Main runs as the program does: from the runner beside langs, with no data.xml yet.
+        File.Delete(Path.Combine(startPath, "data.xml"))
+        ConfigDocument.RemoveAll()
+        My.Settings.upgraded = True
+        My.Settings.key = ""
+        My.Settings.u_license = "http://localhost:8766/verify"
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://localhost:8766/")
+        listener.Start()
+        Dim asked = Threading.Tasks.Task.Run(Function()
+                                                  Dim c As Net.HttpListenerContext = listener.GetContext()
+                                                  Dim b() As Byte = Text.Encoding.ASCII.GetBytes("ERR_KEY")
+                                                  c.Response.OutputStream.Write(b, 0, b.Length)
+                                                  c.Response.Close()
+                                                  Return c.Request.Url.Query
+                                              End Function)
+        Dim startAndAdd = Sub(res As String)
+                              Dim tick As New Timer With {.Interval = 2000}
+                              AddHandler tick.Tick, Sub()
+                                                        tick.Stop()
+                                                        AddSB(res)
+                                                        Application.Exit()
+                                                    End Sub
+                              tick.Start()
+                              Start.Main()
+                          End Sub
+        startAndAdd("https://www.example.org")
+        ' Nothing is sent without a key; a key stored then is sent on the next start.
+        Assert.False(asked.IsCompleted)
+        My.Settings.key = "ABCD-1234-EFGH"
+        startAndAdd(_dir)
+        Assert.True(asked.Wait(5000))
+        Assert.Contains("key=ABCD-1234-EFGH", asked.Result)
+        listener.Stop()
+        Dim saved As New XmlDocument
+        saved.Load(Path.Combine(startPath, "data.xml"))
+        Assert.Equal("https://www.example.org", saved("WEKL_DATA")("L1").GetAttribute("path"))
+        Assert.Equal(_dir, saved("WEKL_DATA")("L2").GetAttribute("path"))
+        Threading.Thread.Sleep(500)
+        Assert.False(verifiedKey)
+        My.Settings.Reset()
     End Sub
 
 End Class
