@@ -614,6 +614,7 @@ SaveLastKey:
                 regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                 ' Passing False means a value that is already absent raises no exception.
                 regKey.DeleteValue("GarveVex Key Launcher", False)
+                regKey.Close()
                 My.Settings.auto_run = False
             End If
         ElseIf cb.Name = "cbToTray" Then

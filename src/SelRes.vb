@@ -73,9 +73,9 @@ Public Class SelRes
         tlvApps.Items.Clear()
         If keyword.Length > 0 Then
             For Each itm As ListViewItem In _allApps
-                ' Case-insensitive substring match: "note" becomes the pattern "*note*" and
-                ' matches "Notepad".
-                If itm.Text.ToLower Like String.Concat("*", keyword, "*") Then
+                ' Case-insensitive substring match: "note" matches "Notepad", and "[" or "#" match
+                ' only themselves.
+                If itm.Text.ToLower.Contains(keyword) Then
                     tlvApps.Items.Add(itm)
                 End If
             Next

@@ -110,6 +110,8 @@ Module SelfService
 		' Both the list and the panel are cleared first, so every call rebuilds the grid from
 		' scratch.
 		allSBs.Clear()
+		' The old tiles and add picture are disposed, not only removed, so their handles are freed.
+		For c As Integer = Main.pMain.Controls.Count - 1 To 0 Step -1 : Main.pMain.Controls(c).Dispose() : Next
 		Main.pMain.Controls.Clear()
 
 		Dim i As Integer
@@ -289,6 +291,8 @@ SetAttrs:
 
 			' The document is saved before LoadSBs, which rebuilds the grid from ConfigDocument.
 			ConfigDocument.Save(dataFile)
+			' A failed save, such as a read-only data file, takes the new node out again and is no success.
+			If Err.Number <> 0 Then ConfigDocument("WEKL_DATA").RemoveChild(xe) : Return False
 			LoadSBs()
 			successful = True
 		End If
@@ -309,6 +313,8 @@ SetAttrs:
 			ConfigDocument("WEKL_DATA")(currentSB.NodeName).SetAttribute("title", title)
 
 			ConfigDocument.Save(dataFile)
+			' A failed save reloads the document from the file and is no success.
+			If Err.Number <> 0 Then ConfigDocument.Load(dataFile) : Return False
 			LoadSBs()
 			successful = True
 		End If

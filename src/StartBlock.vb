@@ -132,9 +132,9 @@ Public Class StartBlock
         If FileExists(Resource) Then
             If GetExtension(Resource).ToLower = ".exe" Then
                 ' An .exe takes its version-info description as its title and falls back to the
-                ' file name when that is blank.
+                ' file name when that is blank or missing.
                 Title = FileVersionInfo.GetVersionInfo(Resource).FileDescription
-                If Title.Trim.Length < 1 Then Title = GetFileNameWithoutExtension(Resource)
+                If String.IsNullOrWhiteSpace(Title) Then Title = GetFileNameWithoutExtension(Resource)
             Else
                 Title = GetFileNameWithoutExtension(Resource)
             End If
@@ -250,6 +250,8 @@ Public Class StartBlock
             ' The settings file is written and saved before the text box and Keys are updated.
             ConfigDocument("WEKL_DATA").Item(NodeName).SetAttribute("keys", newValue)
             ConfigDocument.Save(dataFile)
+            ' A failed save reloads the document from the file and leaves the shortcut as it was.
+            If Err.Number <> 0 Then ConfigDocument.Load(dataFile) : Exit Sub
             shortcut.Text = newValue
             Keys = newValue
         End If
@@ -267,6 +269,8 @@ Public Class StartBlock
         If MsgBox(Nosa("del_confirm") & vbCrLf & vbCrLf & Title & " <" & Keys & ">", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             ConfigDocument("WEKL_DATA").RemoveChild(ConfigDocument("WEKL_DATA").Item(NodeName))
             ConfigDocument.Save(dataFile)
+            ' A failed save reloads the document from the file, so the tile stays.
+            If Err.Number <> 0 Then ConfigDocument.Load(dataFile) : Exit Sub
             LoadSBs()
         End If
     End Sub
