@@ -83,13 +83,13 @@ SaveLastKey:
         For Each ctrl As Control In Controls
             If ctrl.AccessibleDescription IsNot Nothing Then
                 If ctrl.AccessibleDescription.Length > 0 Then
-                    ctrl.Text = Nosa(ctrl.AccessibleDescription)
+                    ctrl.Text = LangText(ctrl.AccessibleDescription)
                 End If
             End If
             If TypeOf ctrl Is Button Then
                 If ctrl.AccessibleName IsNot Nothing Then
                     If ctrl.AccessibleName.Length > 0 Then
-                        ToolTipHelper.SetToolTip(ctrl, Nosa(ctrl.AccessibleName))
+                        ToolTipHelper.SetToolTip(ctrl, LangText(ctrl.AccessibleName))
                     End If
                 End If
             End If
@@ -99,18 +99,18 @@ SaveLastKey:
                     ' panel deeper get "change_res", next to "x" remove buttons and TextBoxes that
                     ' take the key combination.
                     If TypeOf ctrl1 Is PictureBox Then
-                        ToolTipHelper.SetToolTip(ctrl1, Nosa("new_res"))
+                        ToolTipHelper.SetToolTip(ctrl1, LangText("new_res"))
                     End If
                     If TypeOf ctrl1 Is Panel Then
                         For Each ctrl2 As Control In ctrl1.Controls
                             If ctrl2.Text = "x" Then
-                                ToolTipHelper.SetToolTip(ctrl2, Nosa("remove1"))
+                                ToolTipHelper.SetToolTip(ctrl2, LangText("remove1"))
                             End If
                             If TypeOf ctrl2 Is PictureBox Then
-                                ToolTipHelper.SetToolTip(ctrl2, Nosa("change_res"))
+                                ToolTipHelper.SetToolTip(ctrl2, LangText("change_res"))
                             End If
                             If TypeOf ctrl2 Is TextBox Then
-                                ToolTipHelper.SetToolTip(ctrl2, Nosa("set_keys"))
+                                ToolTipHelper.SetToolTip(ctrl2, LangText("set_keys"))
                             End If
                         Next
                     End If
@@ -120,7 +120,7 @@ SaveLastKey:
         For Each c As ToolStripMenuItem In cmsLicense.Items
             If c.AccessibleDescription IsNot Nothing Then
                 If c.AccessibleDescription.Length > 0 Then
-                    c.Text = Nosa(c.AccessibleDescription)
+                    c.Text = LangText(c.AccessibleDescription)
                 End If
             End If
         Next
@@ -132,12 +132,12 @@ SaveLastKey:
                 tsmi = tsmix
                 If tsmi.AccessibleDescription IsNot Nothing Then
                     If tsmi.AccessibleDescription.Length > 0 Then
-                        tsmi.Text = Nosa(tsmi.AccessibleDescription)
+                        tsmi.Text = LangText(tsmi.AccessibleDescription)
                     End If
                 End If
             End If
         Next
-        tsmiHAbout.Text = Nosa("about") & "GarveVex® Key Launcher"
+        tsmiHAbout.Text = LangText("about") & "GarveVex® Key Launcher"
         With cmsLangs
             ' The menu is cleared and refilled on every call, so repeated language reloads do not
             ' add duplicate entries. The language names stay in their own script whatever the
@@ -148,7 +148,7 @@ SaveLastKey:
             .Items.Add("简体中文")
             .Items.Add("繁體中文")
             .Items.Add("-")
-            .Items.Add(Nosa("free_key"))
+            .Items.Add(LangText("free_key"))
         End With
         For Each tsmix As Object In cmsLangs.Items
             If TypeOf tsmix Is ToolStripMenuItem Then
@@ -247,7 +247,7 @@ SaveLastKey:
                 My.Settings.lang = "tc"
             ' This entry opens the translation page and leaves lang unchanged, so the Save below
             ' stores the same value and no reload follows.
-            Case Nosa("free_key")
+            Case LangText("free_key")
                 OpenRes(My.Settings.u_translate)
         End Select
         My.Settings.Save()
@@ -333,7 +333,7 @@ SaveLastKey:
         ' Cancel, keeps the app open. Closes for other reasons, such as Windows shutting down,
         ' pass straight through.
         If e.CloseReason = CloseReason.UserClosing Then
-            If MsgBox(Nosa("ask_exit"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle)) <> MsgBoxResult.Yes Then
+            If MsgBox(LangText("ask_exit"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle)) <> MsgBoxResult.Yes Then
                 e.Cancel = True
             End If
         End If
@@ -435,7 +435,7 @@ SaveLastKey:
             Case "tsmiHLatest"
                 ' The prompt is shown before the check and removed after it; with errors skipped
                 ' outside Debug, AfterPrompt still runs if the check fails.
-                WaitPrompt(Nosa("checking_new"), Me, lProgress)
+                WaitPrompt(LangText("checking_new"), Me, lProgress)
                 CheckLatestVer(False)
                 AfterPrompt(Me, lProgress)
             Case "tsmiHAbout"
@@ -475,11 +475,11 @@ SaveLastKey:
                 ' ends the handler, ERR_KEY shows a message and asks again, and every other error
                 ' ends it. An empty result leaves the loop to store the key.
                 Do
-                    ikey = InputBox(Nosa("input_key_prompt"), "GarveVex® Key Launcher").Trim
+                    ikey = InputBox(LangText("input_key_prompt"), "GarveVex® Key Launcher").Trim
                     If ikey.Length < 1 Then
                         Exit Sub
                     Else
-                        WaitPrompt(Nosa("verifying"), Me, lProgress)
+                        WaitPrompt(LangText("verifying"), Me, lProgress)
                         ' VerifyLicense fills licCompany, licUser, licenseType, licensedPCs and
                         ' licExpire through its arguments, which is why DisplayLicense runs after
                         ' every attempt, whatever the result.
@@ -489,17 +489,17 @@ SaveLastKey:
                         If res.Length > 0 Then
                             Select Case res
                                 Case "ERR_KEY"
-                                    MsgBox(Nosa("error_key"), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "GarveVex® Key Launcher")
+                                    MsgBox(LangText("error_key"), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "GarveVex® Key Launcher")
                                 Case "ERR_CONN"
-                                    MsgBox(Nosa("internet_err"), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "GarveVex® Key Launcher")
+                                    MsgBox(LangText("internet_err"), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "GarveVex® Key Launcher")
                                     Exit Sub
                                 Case "ERR_TIME"
-                                    If MsgBox(Nosa("lic_expi") & vbNewLine & vbNewLine & Nosa("renew_lic"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
+                                    If MsgBox(LangText("lic_expi") & vbNewLine & vbNewLine & LangText("renew_lic"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
                                         Purchase(False)
                                     End If
                                     Exit Sub
                                 Case "ERR_PCS"
-                                    If MsgBox(Nosa("used_up_pcs"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
+                                    If MsgBox(LangText("used_up_pcs"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
                                         Purchase(False)
                                     End If
                                     Exit Sub
@@ -518,7 +518,7 @@ SaveLastKey:
                 My.Settings.u_show_help = My.Settings.u_support & "/" & Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(lics))
                 My.Settings.key = ikey
                 My.Settings.Save()
-                MsgBox(Nosa("congratulation"), CType(MsgBoxStyle.Information, MsgBoxStyle), "GarveVex® Key Launcher")
+                MsgBox(LangText("congratulation"), CType(MsgBoxStyle.Information, MsgBoxStyle), "GarveVex® Key Launcher")
             Case "tsmiLRetrieve"
                 Select Case My.Settings.lang
                     Case "sc"

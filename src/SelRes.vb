@@ -25,7 +25,7 @@ Public Class SelRes
         ' The scan runs only while the list is empty, so showing the same instance again keeps the
         ' loaded items.
         If tlvApps.Items.Count > 0 Then Return
-        WaitPrompt(Nosa("loading_progs"), Me, lProgress)
+        WaitPrompt(LangText("loading_progs"), Me, lProgress)
         tlvApps.BeginUpdate()
         ' Both folders feed one list; shortcuts to an already listed target are skipped by key.
         ListInstalledApps(TFile.GetSpecialFolder(TFile.SpecialFolder.ApplicationShortcuts))
@@ -90,7 +90,7 @@ Public Class SelRes
     Private Sub tbAppsFilter_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbAppsFilter.GotFocus
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Removes the translated placeholder on focus so typing starts in an empty box.
-        If tbAppsFilter.Text = Nosa("search_prog") Then tbAppsFilter.Text = ""
+        If tbAppsFilter.Text = LangText("search_prog") Then tbAppsFilter.Text = ""
     End Sub
 
     Private Sub SelFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles tlvApps.DoubleClick, llSelFile.Click
@@ -102,7 +102,7 @@ Public Class SelRes
             If tlvApps.SelectedItems.Count > 0 Then sel = tlvApps.SelectedItems(0).Tag.ToString
         Else
             Dim ofd As New OpenFileDialog
-            ofd.Filter = Nosa("exe_others")
+            ofd.Filter = LangText("exe_others")
             ofd.Multiselect = False
             ofd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
             ofd.ShowDialog()
@@ -133,7 +133,7 @@ Public Class SelRes
                 tpPrograms.Visible = False
                 tpWeb.Visible = False
                 Dim fbd As New FolderBrowserDialog
-                fbd.Description = Nosa("sel_folder_drive")
+                fbd.Description = LangText("sel_folder_drive")
                 fbd.ShowDialog()
                 If fbd.SelectedPath.Length < 1 Then
                     tc.SelectedTab = tpPrograms
@@ -165,9 +165,9 @@ Public Class SelRes
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Dim url As String = tbURL.Text.Trim
         If url.Length < 10 Then
-            MsgBox(Nosa("valid_url"), MsgBoxStyle.Information)
+            MsgBox(LangText("valid_url"), MsgBoxStyle.Information)
         ElseIf url.Substring(0, 7).ToLower <> "http://" AndAlso url.Substring(0, 8).ToLower <> "https://" Then
-            MsgBox(Nosa("valid_url"), MsgBoxStyle.Information)
+            MsgBox(LangText("valid_url"), MsgBoxStyle.Information)
         Else
             If currentSB Is Nothing Then
                 If Not AddSB(url, tbTitle.Text.Trim) Then Exit Sub
@@ -180,18 +180,18 @@ Public Class SelRes
 
     ''' <summary>
     ''' Each form, page and direct page child whose AccessibleDescription is set gets its text from
-    ''' Nosa using that value as key; controls nested deeper are not translated.
+    ''' LangText using that value as key; controls nested deeper are not translated.
     ''' </summary>
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
         For Each pg As TabPage In tc.TabPages
             If pg.AccessibleDescription IsNot Nothing Then
-                If pg.AccessibleDescription.Length > 0 Then pg.Text = Nosa(pg.AccessibleDescription)
+                If pg.AccessibleDescription.Length > 0 Then pg.Text = LangText(pg.AccessibleDescription)
             End If
             For Each ctrl As Control In pg.Controls
                 If ctrl.AccessibleDescription IsNot Nothing Then
-                    If ctrl.AccessibleDescription.Length > 0 Then ctrl.Text = Nosa(ctrl.AccessibleDescription)
+                    If ctrl.AccessibleDescription.Length > 0 Then ctrl.Text = LangText(ctrl.AccessibleDescription)
                 End If
             Next
         Next

@@ -17,18 +17,18 @@ Module SelfService
 	''' A simple method to help localization. If content are not found, it will display entry value, not empty string.
 	''' </summary>
 	''' <param name="entry">Name of the language element; it is looked up in lower case.</param>
-	Public Function Nosa(ByVal entry As String) As String
+	Public Function LangText(ByVal entry As String) As String
 
 		If Not startPath Like "*Debug" Then On Error Resume Next
 
 		' The key is lower-cased before lookup, so "Load_Res" and "load_res" find the same
 		' element.
 		If LanguageElement(entry.ToLower) IsNot Nothing Then
-			Nosa = LanguageElement(entry.ToLower).GetAttribute("text")
+			LangText = LanguageElement(entry.ToLower).GetAttribute("text")
 		Else
 			' Falling back to the key means an untranslated entry shows its key, e.g. "new_res",
 			' instead of blank text.
-			Nosa = entry
+			LangText = entry
 		End If
 
 	End Function
@@ -79,17 +79,17 @@ Module SelfService
 		' the trial label.
 		Select Case licenseType
 			Case "SG"
-				l = Nosa("single_license")
+				l = LangText("single_license")
 			Case "PS"
-				l = Nosa("personal_license")
+				l = LangText("personal_license")
 			Case "HM"
-				l = Nosa("home_license")
+				l = LangText("home_license")
 			Case "TM"
-				l = Nosa("team_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
+				l = LangText("team_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
 			Case "EP"
-				l = Nosa("enter_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
+				l = LangText("enter_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
 			Case Else
-				l = Nosa("trial_version")
+				l = LangText("trial_version")
 		End Select
 
 		' Main shows the label in its title bar; any other form is treated as About.
@@ -105,7 +105,7 @@ Module SelfService
 
 		If Not startPath Like "*Debug" Then On Error Resume Next
 
-		WaitPrompt(Nosa("load_res") & "...", Main, Main.lProgress)
+		WaitPrompt(LangText("load_res") & "...", Main, Main.lProgress)
 
 		' Both the list and the panel are cleared first, so every call rebuilds the grid from
 		' scratch.
@@ -144,7 +144,7 @@ Module SelfService
 		ill.Left = 9 + 129 * (i Mod 6)
 		' The height is 125, so the centring offset is zero and the picture lines up with its row.
 		ill.Top = CInt((125 - ill.Height) / 2) + 9 + 134 * (i \ 6)
-		Main.ToolTipHelper.SetToolTip(ill, Nosa("new_res"))
+		Main.ToolTipHelper.SetToolTip(ill, LangText("new_res"))
 		ill.Cursor = Cursors.Hand
 		AddHandler ill.MouseEnter, AddressOf Add_MouseEnter
 		AddHandler ill.MouseLeave, AddressOf Add_MouseLeave
@@ -167,9 +167,9 @@ Module SelfService
 			' appears and the dialog is not opened.
 			If licenseType.Length < 1 Then
 				If allSBs.Count >= 3 Then
-					If MsgBox(Nosa("dear_user") & vbCrLf & vbCrLf & Nosa("trial_limit_wekl") & vbCrLf & vbCrLf & _
-									  Nosa("no_limit") & vbCrLf & vbCrLf & _
-									  Nosa("ask_purchase"), _
+					If MsgBox(LangText("dear_user") & vbCrLf & vbCrLf & LangText("trial_limit_wekl") & vbCrLf & vbCrLf & _
+									  LangText("no_limit") & vbCrLf & vbCrLf & _
+									  LangText("ask_purchase"), _
 									  vbQuestion + vbYesNoCancel, "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
 						Purchase()
 					End If
@@ -333,7 +333,7 @@ SetAttrs:
 			' The comparison trims and ignores case, so " C:\App.exe" matches "c:\app.exe". It
 			' stops at the first match and returns True.
 			If i.Resource.ToLower.Trim = res.Trim.ToLower Then
-				MsgBox(Nosa("res_used") & vbCrLf & vbCrLf & res, vbInformation)
+				MsgBox(LangText("res_used") & vbCrLf & vbCrLf & res, vbInformation)
 				successful = True
 				Exit For
 			End If
@@ -408,7 +408,7 @@ SetAttrs:
 	Public Sub CheckLatestVer(Optional ByVal silent As Boolean = False)
 
 		' There is no On Error here; the Try block catches download failures.
-		Dim ver As String = String.Empty, client As WebClient = New WebClient, natd As String = Nosa("cannot_connect") & vbCrLf & vbCrLf & Nosa("set_proxy")
+		Dim ver As String = String.Empty, client As WebClient = New WebClient, natd As String = LangText("cannot_connect") & vbCrLf & vbCrLf & LangText("set_proxy")
 
 		Try
 			ver = client.DownloadString(My.Settings.u_ver)
@@ -416,7 +416,7 @@ SetAttrs:
 			' treated as newer. Other lengths show the connection message.
 			If ver.Length > 2 AndAlso ver.Length < 10 Then
 				If ver <> "2.0" Then
-					If MsgBox(Nosa("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground, "GarveVex® Key Launcher") = MsgBoxResult.Ok Then
+					If MsgBox(LangText("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground, "GarveVex® Key Launcher") = MsgBoxResult.Ok Then
 						Select Case My.Settings.lang
 							Case "sc"
 								OpenRes(My.Settings.u_updates_sc)
@@ -433,7 +433,7 @@ SetAttrs:
 				ElseIf Not silent Then
 					' silent hides the "no new version" and error messages, but a found update
 					' still prompts.
-					MsgBox(Nosa("no_new_ver"), vbInformation, "GarveVex® Key Launcher")
+					MsgBox(LangText("no_new_ver"), vbInformation, "GarveVex® Key Launcher")
 				End If
 			ElseIf Not silent Then
 				MsgBox(natd, vbExclamation, "GarveVex® Key Launcher")
@@ -452,7 +452,7 @@ SetAttrs:
 
 		' Purchase is offered with bPiao set. Whatever the answer, End then terminates the
 		' program.
-		If MsgBox(Nosa("bpiao"), vbQuestion + vbYesNoCancel + vbMsgBoxSetForeground, "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
+		If MsgBox(LangText("bpiao"), vbQuestion + vbYesNoCancel + vbMsgBoxSetForeground, "GarveVex® Key Launcher") = MsgBoxResult.Yes Then
 			Purchase(True)
 		End If
 		End

@@ -111,7 +111,7 @@ Public Class StartBlock
         ' BLOCK_WIDTH, 120.
         ip.Left = (Block.ClientSize.Width - ip.Width) / 2
         ip.Cursor = Cursors.Hand
-        Main.ToolTipHelper.SetToolTip(ip, Nosa("change_res"))
+        Main.ToolTipHelper.SetToolTip(ip, LangText("change_res"))
 
         ' Delete 
         Dim tdel As New Label
@@ -124,7 +124,7 @@ Public Class StartBlock
         ' the label 2 pixels from the right edge.
         tdel.Left = Block.ClientSize.Width - tdel.Width - 2
         tdel.Cursor = Cursors.Hand
-        Main.ToolTipHelper.SetToolTip(tdel, Nosa("remove1"))
+        Main.ToolTipHelper.SetToolTip(tdel, LangText("remove1"))
 
         ' Title 
         Dim lTitle As New Label
@@ -182,7 +182,7 @@ Public Class StartBlock
         ' through Shortcut_KeyUp.
         shortcut.ReadOnly = True
         shortcut.BackColor = Color.White
-        Main.ToolTipHelper.SetToolTip(shortcut, Nosa("set_keys"))
+        Main.ToolTipHelper.SetToolTip(shortcut, LangText("set_keys"))
 
         ' Moving onto a child control raises MouseLeave on the panel. The children's MouseEnter
         ' handlers therefore highlight the tile again.
@@ -243,7 +243,7 @@ Public Class StartBlock
         If newValue <> oldValue Then
             For Each g As StartBlock In allSBs
                 If g.Keys = newValue Then
-                    MsgBox(Nosa("key_used") & vbCrLf & vbCrLf & g.Title & " <" & newValue & ">", MsgBoxStyle.Information)
+                    MsgBox(LangText("key_used") & vbCrLf & vbCrLf & g.Title & " <" & newValue & ">", MsgBoxStyle.Information)
                     Exit Sub
                 End If
             Next
@@ -266,7 +266,7 @@ Public Class StartBlock
         If startPath Like "*Debug" = False Then On Error Resume Next
         ' The prompt names the tile and its keys. Only Ok removes this tile's node from WEKL_DATA,
         ' saves the file and then calls LoadSBs.
-        If MsgBox(Nosa("del_confirm") & vbCrLf & vbCrLf & Title & " <" & Keys & ">", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+        If MsgBox(LangText("del_confirm") & vbCrLf & vbCrLf & Title & " <" & Keys & ">", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             ConfigDocument("WEKL_DATA").RemoveChild(ConfigDocument("WEKL_DATA").Item(NodeName))
             ConfigDocument.Save(dataFile)
             ' A failed save reloads the document from the file, so the tile stays.

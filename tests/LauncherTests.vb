@@ -156,8 +156,8 @@ Public Class LauncherTests
             Next
             Assert.Equal(LanguageElement.ChildNodes.Count, other("LANG_TEXT").ChildNodes.Count)
         Next
-        Assert.Equal("Trial version", Nosa("Trial_Version"))
-        Assert.Equal("no_such_key", Nosa("no_such_key"))
+        Assert.Equal("Trial version", LangText("Trial_Version"))
+        Assert.Equal("no_such_key", LangText("no_such_key"))
     End Sub
 
     <Fact>
@@ -178,7 +178,7 @@ Public Class LauncherTests
         keyUp.Invoke(box, New Object() {New KeyEventArgs(Keys.Control Or Keys.B)})
         Dim used As List(Of String) = Answer(DialogResult.OK)
         keyUp.Invoke(box, New Object() {New KeyEventArgs(Keys.Alt Or Keys.D1)})
-        Assert.StartsWith(Nosa("key_used"), used(0))
+        Assert.StartsWith(LangText("key_used"), used(0))
         saved.Load(dataFile)
         Assert.Equal("Ctrl+B", saved("WEKL_DATA")("L1").GetAttribute("keys"))
         Assert.Equal("Ctrl+B", box.Text)
@@ -203,7 +203,7 @@ Public Class LauncherTests
         Dim add As PictureBox = allSBs(0).Block.Parent.Controls.OfType(Of PictureBox).Single
         Dim shown As List(Of String) = Answer(DialogResult.No)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(add, New Object() {EventArgs.Empty})
-        Assert.Contains(Nosa("trial_limit_wekl"), shown.Single)
+        Assert.Contains(LangText("trial_limit_wekl"), shown.Single)
         Assert.Equal(3, allSBs.Count)
     End Sub
 
@@ -233,7 +233,7 @@ Public Class LauncherTests
         GetType(Main).GetMethod("cmsLangs_ItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {form, New ToolStripItemClickedEventArgs(New ToolStripMenuItem(LanguageSlovenian))})
         My.Settings.Reload()
         Assert.Equal("sl", My.Settings.lang)
-        Assert.Equal("Preizkusna različica", Nosa("trial_version"))
+        Assert.Equal("Preizkusna različica", LangText("trial_version"))
         form.Dispose()
     End Sub
 
@@ -245,7 +245,7 @@ Public Class LauncherTests
             File.WriteAllText(ver, v)
             Dim shown As List(Of String) = Answer(DialogResult.Cancel)
             CheckLatestVer()
-            Assert.Equal(Nosa(If(v = "2.0", "no_new_ver", "new_ver_found")), shown.Single)
+            Assert.Equal(LangText(If(v = "2.0", "no_new_ver", "new_ver_found")), shown.Single)
         Next
     End Sub
 
