@@ -77,7 +77,7 @@ SaveLastKey:
             On Error Resume Next
         End If
 
-        Dim deSelected As Boolean
+        Dim langChecked As Boolean
         ' Only the form's own controls and two levels of nested panels are walked. Controls deeper
         ' down keep their text and tooltips.
         For Each ctrl As Control In Controls
@@ -160,14 +160,14 @@ SaveLastKey:
                     (My.Settings.lang = "sl" AndAlso tsmi.Text = "Slovenščina") OrElse
                     (My.Settings.lang = "tc" AndAlso tsmi.Text = "繁體中文") Then
                     tsmi.Checked = True
-                    deSelected = True
+                    langChecked = True
                     Exit For
                 End If
             End If
         Next
         ' An unknown or empty lang setting leaves nothing checked, so English is checked as the
         ' fallback.
-        If Not deSelected Then
+        If Not langChecked Then
             For Each tsmix As Object In cmsLangs.Items
                 If TypeOf tsmix Is ToolStripMenuItem Then
                     tsmi = tsmix

@@ -136,19 +136,19 @@ Module SelfService
 		Next
 
 		' The add picture takes the slot right after the last block.
-		Dim ill As PictureBox = New PictureBox
-		ill.Image = My.Resources.add48
-		ill.SizeMode = PictureBoxSizeMode.CenterImage
-		ill.Size = New Size(120, 125)
-		ill.Parent = Main.pMain
-		ill.Left = 9 + 129 * (i Mod 6)
+		Dim addPicture As PictureBox = New PictureBox
+		addPicture.Image = My.Resources.add48
+		addPicture.SizeMode = PictureBoxSizeMode.CenterImage
+		addPicture.Size = New Size(120, 125)
+		addPicture.Parent = Main.pMain
+		addPicture.Left = 9 + 129 * (i Mod 6)
 		' The height is 125, so the centring offset is zero and the picture lines up with its row.
-		ill.Top = CInt((125 - ill.Height) / 2) + 9 + 134 * (i \ 6)
-		Main.ToolTipHelper.SetToolTip(ill, LangText("new_res"))
-		ill.Cursor = Cursors.Hand
-		AddHandler ill.MouseEnter, AddressOf Add_MouseEnter
-		AddHandler ill.MouseLeave, AddressOf Add_MouseLeave
-		AddHandler ill.Click, AddressOf SelRes_Click
+		addPicture.Top = CInt((125 - addPicture.Height) / 2) + 9 + 134 * (i \ 6)
+		Main.ToolTipHelper.SetToolTip(addPicture, LangText("new_res"))
+		addPicture.Cursor = Cursors.Hand
+		AddHandler addPicture.MouseEnter, AddressOf Add_MouseEnter
+		AddHandler addPicture.MouseLeave, AddressOf Add_MouseLeave
+		AddHandler addPicture.Click, AddressOf SelRes_Click
 
 		AfterPrompt(Main, Main.lProgress)
 
@@ -228,63 +228,63 @@ Module SelfService
 
 		' A duplicate resource is refused; CheckResUsed has already told the user.
 		If Not CheckResUsed(res) Then
-			Dim keypath As String = String.Empty, keysrc As String = String.Empty, xe As XmlElement
+			Dim nodeName As String = String.Empty, newKeys As String = String.Empty, xe As XmlElement
 
 			If ConfigDocument("WEKL_DATA").HasChildNodes Then
 				' Node names are "L" plus a number, and the new one is the last child's number
 				' plus one, e.g. last L7 gives L8.
-				keypath = "L" & CStr(CInt(ConfigDocument("WEKL_DATA").LastChild.Name.Substring(1)) + 1)
-				ConfigDocument("WEKL_DATA").AppendChild(ConfigDocument.CreateElement(keypath))
-				xe = ConfigDocument("WEKL_DATA")(keypath)
+				nodeName = "L" & CStr(CInt(ConfigDocument("WEKL_DATA").LastChild.Name.Substring(1)) + 1)
+				ConfigDocument("WEKL_DATA").AppendChild(ConfigDocument.CreateElement(nodeName))
+				xe = ConfigDocument("WEKL_DATA")(nodeName)
 			Else
 				ConfigDocument("WEKL_DATA").AppendChild(ConfigDocument.CreateElement("L1"))
 				xe = ConfigDocument("WEKL_DATA")("L1")
 			End If
 
 			' The shortcuts already in use are gathered so that a free one can be picked.
-			Dim sl As New Generic.List(Of String)
+			Dim usedKeys As New Generic.List(Of String)
 
 			For Each i As StartBlock In allSBs
-				sl.Add(i.Keys)
+				usedKeys.Add(i.Keys)
 			Next
 
 			' The search order is Ctrl+L0..L9, Alt+L0..L9, Ctrl+A..Z, then Alt+A..Z. The first
 			' unused shortcut jumps to SetAttrs.
 			For i As Integer = 0 To 9
-				keysrc = "Ctrl+L" & i.ToString
-				If Not sl.Contains(keysrc) Then
+				newKeys = "Ctrl+L" & i.ToString
+				If Not usedKeys.Contains(newKeys) Then
 					GoTo SetAttrs
 				End If
 			Next
 
 			For i As Integer = 0 To 9
-				keysrc = "Alt+L" & i.ToString
-				If Not sl.Contains(keysrc) Then
+				newKeys = "Alt+L" & i.ToString
+				If Not usedKeys.Contains(newKeys) Then
 					GoTo SetAttrs
 				End If
 			Next
 
 			For i As Integer = 65 To 90
-				keysrc = "Ctrl+" & Chr(i)
-				If Not sl.Contains(keysrc) Then
+				newKeys = "Ctrl+" & Chr(i)
+				If Not usedKeys.Contains(newKeys) Then
 					GoTo SetAttrs
 				End If
 			Next
 
 			For i As Integer = 65 To 90
-				keysrc = "Alt+" & Chr(i)
-				If Not sl.Contains(keysrc) Then
+				newKeys = "Alt+" & Chr(i)
+				If Not usedKeys.Contains(newKeys) Then
 					GoTo SetAttrs
 				End If
 			Next
 
 			' When all 72 shortcuts are taken, Ctrl+\ is assigned even if it is already held.
-			keysrc = "Ctrl+\"
+			newKeys = "Ctrl+\"
 
 SetAttrs:
 			With xe
 				.SetAttribute("path", res)
-				.SetAttribute("keys", keysrc)
+				.SetAttribute("keys", newKeys)
 				.SetAttribute("title", title)
 				.SetAttribute("enabled", "Y")
 			End With
@@ -327,19 +327,19 @@ SetAttrs:
 
 		If Not startPath Like "*Debug" Then On Error Resume Next
 
-		Dim successful As Boolean = False
+		Dim used As Boolean = False
 
 		For Each i As StartBlock In allSBs
 			' The comparison trims and ignores case, so " C:\App.exe" matches "c:\app.exe". It
 			' stops at the first match and returns True.
 			If i.Resource.ToLower.Trim = res.Trim.ToLower Then
 				MsgBox(LangText("res_used") & vbCrLf & vbCrLf & res, vbInformation)
-				successful = True
+				used = True
 				Exit For
 			End If
 		Next
 
-		Return successful
+		Return used
 
 	End Function
 
@@ -408,7 +408,7 @@ SetAttrs:
 	Public Sub CheckLatestVer(Optional ByVal silent As Boolean = False)
 
 		' There is no On Error here; the Try block catches download failures.
-		Dim ver As String = String.Empty, client As WebClient = New WebClient, natd As String = LangText("cannot_connect") & vbCrLf & vbCrLf & LangText("set_proxy")
+		Dim ver As String = String.Empty, client As WebClient = New WebClient, noConnection As String = LangText("cannot_connect") & vbCrLf & vbCrLf & LangText("set_proxy")
 
 		Try
 			ver = client.DownloadString(My.Settings.u_ver)
@@ -436,11 +436,11 @@ SetAttrs:
 					MsgBox(LangText("no_new_ver"), vbInformation, "GarveVex® Key Launcher")
 				End If
 			ElseIf Not silent Then
-				MsgBox(natd, vbExclamation, "GarveVex® Key Launcher")
+				MsgBox(noConnection, vbExclamation, "GarveVex® Key Launcher")
 			End If
 		Catch ex As Exception
 			If Not silent Then
-				MsgBox(natd, vbExclamation, "GarveVex® Key Launcher")
+				MsgBox(noConnection, vbExclamation, "GarveVex® Key Launcher")
 			End If
 		End Try
 
