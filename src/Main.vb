@@ -137,16 +137,16 @@ SaveLastKey:
                 End If
             End If
         Next
-        tsmiHAbout.Text = LangText("about") & "GarveVex® Key Launcher"
+        tsmiHAbout.Text = LangText("about") & Declarer.ProductName
         With cmsLangs
             ' The menu is cleared and refilled on every call, so repeated language reloads do not
             ' add duplicate entries. The language names stay in their own script whatever the
             ' interface language is.
             .Items.Clear()
-            .Items.Add("English")
-            .Items.Add("Slovenščina")
-            .Items.Add("简体中文")
-            .Items.Add("繁體中文")
+            .Items.Add(LanguageEnglish)
+            .Items.Add(LanguageSlovenian)
+            .Items.Add(LanguageSimplifiedChinese)
+            .Items.Add(LanguageTraditionalChinese)
             .Items.Add("-")
             .Items.Add(LangText("free_key"))
         End With
@@ -155,10 +155,10 @@ SaveLastKey:
                 tsmi = tsmix
                 ' Maps each stored code to its menu label; cmsLangs_ItemClicked holds the reverse
                 ' mapping and the two must be kept in step.
-                If (My.Settings.lang = "en" AndAlso tsmi.Text = "English") OrElse
-                    (My.Settings.lang = "sc" AndAlso tsmi.Text = "简体中文") OrElse
-                    (My.Settings.lang = "sl" AndAlso tsmi.Text = "Slovenščina") OrElse
-                    (My.Settings.lang = "tc" AndAlso tsmi.Text = "繁體中文") Then
+                If (My.Settings.lang = "en" AndAlso tsmi.Text = LanguageEnglish) OrElse
+                    (My.Settings.lang = "sc" AndAlso tsmi.Text = LanguageSimplifiedChinese) OrElse
+                    (My.Settings.lang = "sl" AndAlso tsmi.Text = LanguageSlovenian) OrElse
+                    (My.Settings.lang = "tc" AndAlso tsmi.Text = LanguageTraditionalChinese) Then
                     tsmi.Checked = True
                     langChecked = True
                     Exit For
@@ -171,7 +171,7 @@ SaveLastKey:
             For Each tsmix As Object In cmsLangs.Items
                 If TypeOf tsmix Is ToolStripMenuItem Then
                     tsmi = tsmix
-                    If tsmi.Text = "English" Then
+                    If tsmi.Text = LanguageEnglish Then
                         tsmi.Checked = True
                         Exit For
                     End If
@@ -237,13 +237,13 @@ SaveLastKey:
         Dim oriLang As String = My.Settings.lang
         cmsLangs.Visible = False
         Select Case e.ClickedItem.Text
-            Case "English"
+            Case LanguageEnglish
                 My.Settings.lang = "en"
-            Case "简体中文"
+            Case LanguageSimplifiedChinese
                 My.Settings.lang = "sc"
-            Case "Slovenščina"
+            Case LanguageSlovenian
                 My.Settings.lang = "sl"
-            Case "繁體中文"
+            Case LanguageTraditionalChinese
                 My.Settings.lang = "tc"
             ' This entry opens the translation page and leaves lang unchanged, so the Save below
             ' stores the same value and no reload follows.

@@ -139,11 +139,11 @@ Module SelfService
 		Dim addPicture As PictureBox = New PictureBox
 		addPicture.Image = My.Resources.add48
 		addPicture.SizeMode = PictureBoxSizeMode.CenterImage
-		addPicture.Size = New Size(120, 125)
+		addPicture.Size = New Size(StartBlock.BLOCK_WIDTH, StartBlock.BLOCK_HEIGHT)
 		addPicture.Parent = Main.pMain
 		addPicture.Left = 9 + 129 * (i Mod 6)
 		' The height is 125, so the centring offset is zero and the picture lines up with its row.
-		addPicture.Top = CInt((125 - addPicture.Height) / 2) + 9 + 134 * (i \ 6)
+		addPicture.Top = CInt((StartBlock.BLOCK_HEIGHT - addPicture.Height) / 2) + 9 + 134 * (i \ 6)
 		Main.ToolTipHelper.SetToolTip(addPicture, LangText("new_res"))
 		addPicture.Cursor = Cursors.Hand
 		AddHandler addPicture.MouseEnter, AddressOf Add_MouseEnter
@@ -412,11 +412,11 @@ SetAttrs:
 
 		Try
 			ver = client.DownloadString(My.Settings.u_ver)
-			' A reply of 3 to 9 characters counts as a version, and any value other than "2.0" is
+			' A reply of 3 to 9 characters counts as a version, and any value other than MAIN_VER is
 			' treated as newer. Other lengths show the connection message.
 			If ver.Length > 2 AndAlso ver.Length < 10 Then
-				If ver <> "2.0" Then
-					If MsgBox(LangText("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground, "GarveVex® Key Launcher") = MsgBoxResult.Ok Then
+				If ver <> MAIN_VER Then
+					If MsgBox(LangText("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground, ProductName) = MsgBoxResult.Ok Then
 						Select Case My.Settings.lang
 							Case "sc"
 								OpenRes(My.Settings.u_updates_sc)
@@ -433,14 +433,14 @@ SetAttrs:
 				ElseIf Not silent Then
 					' silent hides the "no new version" and error messages, but a found update
 					' still prompts.
-					MsgBox(LangText("no_new_ver"), vbInformation, "GarveVex® Key Launcher")
+					MsgBox(LangText("no_new_ver"), vbInformation, ProductName)
 				End If
 			ElseIf Not silent Then
-				MsgBox(noConnection, vbExclamation, "GarveVex® Key Launcher")
+				MsgBox(noConnection, vbExclamation, ProductName)
 			End If
 		Catch ex As Exception
 			If Not silent Then
-				MsgBox(noConnection, vbExclamation, "GarveVex® Key Launcher")
+				MsgBox(noConnection, vbExclamation, ProductName)
 			End If
 		End Try
 
