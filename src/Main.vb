@@ -333,7 +333,7 @@ SaveLastKey:
         ' Cancel, keeps the app open. Closes for other reasons, such as Windows shutting down,
         ' pass straight through.
         If e.CloseReason = CloseReason.UserClosing Then
-            If MsgBox(LangText("ask_exit"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle)) <> MsgBoxResult.Yes Then
+            If MsgBox(LangText("ask_exit"), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question) <> MsgBoxResult.Yes Then
                 e.Cancel = True
             End If
         End If

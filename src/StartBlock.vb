@@ -92,7 +92,6 @@ Public Class StartBlock
         If Not Resource.ToLower Like "http://*" AndAlso Not Resource.ToLower Like "https://*" Then
             If Not FileExists(Resource) AndAlso Not DirectoryExists(Resource) Then Successful = False : Exit Sub
         End If
-        Block = _pBlock
         Block.Parent = Main.pMain
         Block.Size = New Size(BLOCK_WIDTH, BLOCK_HEIGHT)
         Main.ToolTipHelper.SetToolTip(Block, Resource)
@@ -224,7 +223,7 @@ Public Class StartBlock
         If startPath Like "*Debug" = False Then On Error Resume Next
         Dim key As String = ConvertKeyCodeToString(e.KeyCode)
         ' Only key names of at most two characters, other than "Up" and "Tab", go on to be bound.
-        If key.Length > 2 OrElse InStrings(key, New String() {"Up", "Tab"}) Then Exit Sub
+        If key.Length > 2 OrElse InStrings(key, "Up", "Tab") Then Exit Sub
         Dim shortcut As TextBox = DirectCast(sender, TextBox)
         Dim oldValue As String = shortcut.Text
         Dim newValue As String = String.Empty
