@@ -194,7 +194,7 @@ SaveLastKey:
         LoadLangText()
         LoadSBs()
         LoadSettings()
-        ' A form that starts hidden can be brought back through TrayIcon; see ni_Click.
+        ' A form that starts hidden can be brought back through TrayIcon; see TrayIcon_Click.
         If My.Settings.to_tray Then
             Hide()
         End If
@@ -299,7 +299,7 @@ SaveLastKey:
         _kbHook = New KeyboardHook
     End Sub
 
-    Private Sub ni_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrayIcon.Click
+    Private Sub TrayIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrayIcon.Click
         If startPath Like "*Debug" Then
         Else
             On Error Resume Next
@@ -316,7 +316,7 @@ SaveLastKey:
             On Error Resume Next
         End If
 
-        ' Minimizing hides the window instead of leaving a taskbar button; ni_Click restores it to
+        ' Minimizing hides the window instead of leaving a taskbar button; TrayIcon_Click restores it to
         ' Normal.
         If Me.WindowState = FormWindowState.Minimized Then
             Me.Hide()
